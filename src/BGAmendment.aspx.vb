@@ -48,7 +48,7 @@ Public Class BG_BGAmendment
     Protected WithEvents uxNewBGAmount As Global.System.Web.UI.WebControls.TextBox
     ''' <summary>
     ''' Save and update send this field's value as the new amount. Loading an existing amendment
-    ''' fills uxNewBGAmount but not this field.
+    ''' fills it with the same value as uxNewBGAmount.
     ''' </summary>
     Protected WithEvents uxNewBGAmounthdn As Global.System.Web.UI.WebControls.HiddenField
     Protected WithEvents uxAmendmentCharges As Global.System.Web.UI.WebControls.TextBox
@@ -128,9 +128,9 @@ Public Class BG_BGAmendment
             Else
                 UserControls.MessageBox.Show("Record updated successfully.")
             End If
-            ' Clear runs after every return value, including 1. The form is emptied and put back
-            ' into new-record mode even when the service reported nothing saved.
-            Clear()
+            ' Clear runs only when the service saved the record. After a return of 1 the form keeps
+            ' the guarantee and what was typed.
+            If ID <> 1 Then Clear()
         Catch ex As Exception
             UserControls.MessageBox.Show(ex.Message)
         End Try
@@ -168,12 +168,11 @@ Public Class BG_BGAmendment
             ' selected organisation element.
             ds = lClient.Search_BGAmendment(Session("HelpDesk_AccountId"), SessionHelper.SelectedAccountOrgElementId)
             If Not ds Is Nothing Then
-                ' This assumes the DataSet has at least one table. With no rows the grid is not
-                ' rebound, so it keeps whatever it last showed.
-                If ds.Tables(0).Rows.Count > 0 Then
-                    uxBGApplicationGrid.DataSource = ds
-                    uxBGApplicationGrid.DataBind()
-                Else
+                ' This assumes the DataSet has at least one table. The grid is rebound even with no
+                ' rows, so an empty result empties the list.
+                uxBGApplicationGrid.DataSource = ds
+                uxBGApplicationGrid.DataBind()
+                If ds.Tables(0).Rows.Count = 0 Then
                     UserControls.MessageBox.Show("Record does not exists.")
                 End If
             End If
@@ -288,8 +287,8 @@ Public Class BG_BGAmendment
         Dim Params As New Dictionary(Of String, Object)
         Try
             If Not (Request.QueryString("id") Is Nothing) Then
-                If Not String.IsNullOrEmpty(Request.QueryString("id")) Then Params.Add(ID, Request.QueryString("id"))
-                If Not String.IsNullOrEmpty(Me.uxBGApplicationID.Text) Then Params.Add(ResultId, Convert.ToInt32(Me.uxBGApplicationID.Text))
+                If Not String.IsNullOrEmpty(Request.QueryString("id")) Then ID = Request.QueryString("id")
+                If Not String.IsNullOrEmpty(Me.uxBGApplicationID.Text) Then ResultId = Convert.ToInt32(Me.uxBGApplicationID.Text)
                 Dim lClient As New Proxy.RequestClient
                 lClient.DeleteBGAmendment(ID, ResultId, SessionHelper.SelectedAccountOrgElementId)
             End If
@@ -471,6 +470,7 @@ Public Class BG_BGAmendment
                         Else
                             uxNewBGAmount.Text = String.Empty
                         End If
+                        uxNewBGAmounthdn.Value = uxNewBGAmount.Text
                         If Not String.IsNullOrEmpty(.Rows(0)("AmendmentCharges").ToString()) Then
                             uxAmendmentCharges.Text = Convert.ToDecimal(.Rows(0)("AmendmentCharges")).ToString("#0.00")
                         Else

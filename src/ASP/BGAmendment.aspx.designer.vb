@@ -741,7 +741,7 @@ Namespace ASP
         Private Function __BuildControl__control10() As BoundField
             Dim field As New BoundField()
             field.DataField = "NewBeneficiary"
-            field.HeaderText = "Sanction Date"
+            field.HeaderText = "Beneficiary Name"
             __BuildControl__control11(field.HeaderStyle)
             Return field
         End Function
