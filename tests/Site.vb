@@ -17,6 +17,7 @@ Public Class Site
         host = Process.Start(start)
         Using client As New HttpClient()
             For attempt As Integer = 1 To 180
+                If host.HasExited Then Exit For
                 Try
                     If client.GetAsync(PageUrl).Result.IsSuccessStatusCode Then Return
                 Catch ex As AggregateException
