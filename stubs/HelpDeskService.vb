@@ -21,7 +21,8 @@ Namespace MelleLio.WsHelpDesk.Proxy
 
         ''' <summary>The guarantee picked from the guarantee list, or no row.</summary>
         Public Function Load_BGByGrid(ByVal BGApplicationId As Integer, ByVal OrgElementId As Integer) As DataSet
-            Return Guarantees(Function(g) g Is Guarantee(BGApplicationId, OrgElementId))
+            Dim picked As DataRow = Guarantee(BGApplicationId, OrgElementId)
+            Return Guarantees(Function(g) g Is picked)
         End Function
 
         ''' <summary>The amendments of the help-desk account's guarantees in the organisation element.</summary>
