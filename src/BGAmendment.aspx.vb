@@ -180,6 +180,10 @@ Public Class BG_BGAmendment
             UserControls.MessageBox.Show(ex.Message)
         End Try
     End Sub
+    Protected Sub uxBGApplicationGrid_PageIndexChanging(ByVal sender As Object, ByVal e As GridViewPageEventArgs) Handles uxBGApplicationGrid.PageIndexChanging
+        uxBGApplicationGrid.PageIndex = e.NewPageIndex
+        Call uxSearch_Click(sender, e)
+    End Sub
     Private Sub LoadBGApplicationByGrid()
         Dim Params As New Dictionary(Of String, Object)
         Try

@@ -65,6 +65,23 @@ Public Class AmendmentTests
     End Sub
 
     <Fact>
+    Public Sub TheSearchListsSecondPageShowsTheEleventhAmendment()
+        For i As Integer = 1 To 11
+            SaveAmendment("101", "Paged Applicant " & i, "1000", "0.00", "1501000.00")
+        Next
+        Dim list As Browser = New Browser().Open("").Click("uxSearch")
+        Assert.Equal(10, Regex.Matches(list.Html, "openmode=select&id=").Count)
+        Assert.DoesNotContain("<td>Paged Applicant 11</td>", list.Html)
+
+        list.PostBack("uxBGApplicationGrid", "Page$2")
+
+        Assert.Equal(HttpStatusCode.OK, list.Response.StatusCode)
+        Assert.Equal(1, Regex.Matches(list.Html, "openmode=select&id=").Count)
+        Assert.Contains("<td>Paged Applicant 11</td>", list.Html)
+        Assert.False(list.Enabled("uxBG"))
+    End Sub
+
+    <Fact>
     Public Sub BackUnlocksTheProductsOnlyInNewRecordMode()
         Dim page As Browser = New Browser().Open("").Click("uxSearch").Click("uxBack")
         Assert.True(page.Enabled("uxSave"))

@@ -71,6 +71,14 @@ Public Class Browser
         Return Submit(fields)
     End Function
 
+    ''' <summary>Posts back as a control's own script link does, such as a grid's page link.</summary>
+    Public Function PostBack(ByVal control As String, ByVal argument As String) As Browser
+        Dim fields As Dictionary(Of String, String) = Form()
+        fields("__EVENTTARGET") = Prefix & control
+        fields("__EVENTARGUMENT") = argument
+        Return Submit(fields)
+    End Function
+
     Public Function Alerts() As List(Of String)
         Return Regex.Matches(Html, "alert\('((?:[^'\\]|\\.)*)'\)").Select(Function(m) Regex.Unescape(m.Groups(1).Value)).ToList()
     End Function
