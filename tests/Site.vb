@@ -65,15 +65,12 @@ Public Class Browser
 
     ''' <summary>Picks a product radio button, which posts back at once.</summary>
     Public Function Pick(ByVal radio As String) As Browser
-        Dim fields As Dictionary(Of String, String) = Form()
-        fields(Prefix & "Product") = radio
-        fields("__EVENTTARGET") = Prefix & radio
-        Return Submit(fields)
+        Return PostBack(radio, "", "Product", radio)
     End Function
 
     ''' <summary>Posts back as a control's own script link does, such as a grid's page link.</summary>
-    Public Function PostBack(ByVal control As String, ByVal argument As String) As Browser
-        Dim fields As Dictionary(Of String, String) = Form()
+    Public Function PostBack(ByVal control As String, ByVal argument As String, ByVal ParamArray typed As String()) As Browser
+        Dim fields As Dictionary(Of String, String) = Form(typed)
         fields("__EVENTTARGET") = Prefix & control
         fields("__EVENTARGUMENT") = argument
         Return Submit(fields)
