@@ -185,7 +185,6 @@ Public Class BG_BGAmendment
         Call uxSearch_Click(sender, e)
     End Sub
     Private Sub LoadBGApplicationByGrid()
-        Dim Params As New Dictionary(Of String, Object)
         Try
 
             If Not (Request.QueryString("bgid") Is Nothing) Then
@@ -288,7 +287,6 @@ Public Class BG_BGAmendment
     Protected Sub uxDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxDelete.Click
         Dim ID As Integer
         Dim ResultId As Integer
-        Dim Params As New Dictionary(Of String, Object)
         Try
             If Not (Request.QueryString("id") Is Nothing) Then
                 If Not String.IsNullOrEmpty(Request.QueryString("id")) Then ID = Request.QueryString("id")
@@ -347,8 +345,7 @@ Public Class BG_BGAmendment
         End Try
     End Sub
     Private Sub LoadBGAmendmentDetails()
-        Dim Params As New Dictionary(Of String, Object)
-        Dim ds As New DataSet
+        Dim ds As DataSet
         Try
 
             If Not (Request.QueryString("id") Is Nothing) Then
